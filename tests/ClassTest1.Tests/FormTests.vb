@@ -36,8 +36,11 @@ Public Class FormTests
                 Next
             End Sub
         objTimer.Start()
-        prcAction()
-        objTimer.Dispose()
+        Try
+            prcAction()
+        Finally
+            objTimer.Dispose()
+        End Try
         Return strText
     End Function
 
