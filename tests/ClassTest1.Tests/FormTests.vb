@@ -44,14 +44,19 @@ Public Class FormTests
         Return strText
     End Function
 
+    ' テストで書く二人（姓、名、ふりがな、誕生日、年収）
+    Private ReadOnly mastrSuzuki() As String = {"鈴木", "花子", "すずき", "1985/05/06", "4000000"}
+    Private ReadOnly mastrAbe() As String = {"阿部", "次郎", "あべ", "1970/12/31", "7000000"}
+
     '-----------------------------------------------------
-    ' Outline : 姓、名、ふりがな、誕生日、年収の順にテキストボックスに入力する
+    ' Outline : 一人分をテキストボックスに入力して「書く」ボタンを押す
     '-----------------------------------------------------
-    Private Sub mprcEnter(ByVal objForm As Form, ByVal ParamArray astrValues() As String)
+    Private Sub mprcWrite(ByVal objForm As Form, ByVal astrValues() As String)
         Dim astrNames() As String = {"txtSei", "txtMei", "txtFurigana", "txtBirth", "txtIncome"}
         For intIndex As Integer = 0 To astrNames.Length - 1
             objForm.Controls(astrNames(intIndex)).Text = astrValues(intIndex)
         Next
+        CType(objForm.Controls("btnWrite"), Button).PerformClick()
     End Sub
 
     <Theory>
@@ -78,8 +83,7 @@ Public Class FormTests
     Public Sub Class1_WriteThenRead_ShowsThePerson()
         Dim objForm As New frmClass1
         objForm.Show()
-        mprcEnter(objForm, "山田", "太郎", "やまだ", "1990/01/02", "5000000")
-        objForm.btnWrite.PerformClick()
+        mprcWrite(objForm, {"山田", "太郎", "やまだ", "1990/01/02", "5000000"})
 
         Dim strMessage As String = fMessageOf(AddressOf objForm.btnRead.PerformClick)
 
@@ -101,10 +105,8 @@ Public Class FormTests
     Public Sub Collection1_WritesTwo_AndReadsTheSecondByIndex()
         Dim objForm As New frmCollection1
         objForm.Show()
-        mprcEnter(objForm, "鈴木", "花子", "すずき", "1985/05/06", "4000000")
-        objForm.btnWrite.PerformClick()
-        mprcEnter(objForm, "阿部", "次郎", "あべ", "1970/12/31", "7000000")
-        objForm.btnWrite.PerformClick()
+        mprcWrite(objForm, mastrSuzuki)
+        mprcWrite(objForm, mastrAbe)
 
         Assert.Equal("2人", objForm.lblNumber.Text)
         Assert.Equal({0, 1}, objForm.lstPersonIndex.Items.Cast(Of Integer))
@@ -121,10 +123,8 @@ Public Class FormTests
     Public Sub SortList_ReadsByIndexInFuriganaOrder()
         Dim objForm As New frmSortList
         objForm.Show()
-        mprcEnter(objForm, "鈴木", "花子", "すずき", "1985/05/06", "4000000")
-        objForm.btnWrite.PerformClick()
-        mprcEnter(objForm, "阿部", "次郎", "あべ", "1970/12/31", "7000000")
-        objForm.btnWrite.PerformClick()
+        mprcWrite(objForm, mastrSuzuki)
+        mprcWrite(objForm, mastrAbe)
 
         Assert.Equal("2人", objForm.lblNumber.Text)
         Assert.Equal({0, 1}, objForm.lstPersonIndex.Items.Cast(Of Integer))
@@ -140,11 +140,9 @@ Public Class FormTests
     Public Sub SortList_StoredFurigana_IsRefused()
         Dim objForm As New frmSortList
         objForm.Show()
-        mprcEnter(objForm, "鈴木", "花子", "すずき", "1985/05/06", "4000000")
-        objForm.btnWrite.PerformClick()
-        mprcEnter(objForm, "佐藤", "一郎", "すずき", "1970/12/31", "7000000")
+        mprcWrite(objForm, mastrSuzuki)
 
-        Dim strMessage As String = fMessageOf(AddressOf objForm.btnWrite.PerformClick)
+        Dim strMessage As String = fMessageOf(Sub() mprcWrite(objForm, {"佐藤", "一郎", "すずき", "1970/12/31", "7000000"}))
 
         Assert.Equal("このキーは、すでに使われています", strMessage)
         Assert.Equal("1人", objForm.lblNumber.Text)
@@ -156,10 +154,8 @@ Public Class FormTests
     Public Sub SortList_Search_ReadsByFurigana()
         Dim objForm As New frmSortList
         objForm.Show()
-        mprcEnter(objForm, "鈴木", "花子", "すずき", "1985/05/06", "4000000")
-        objForm.btnWrite.PerformClick()
-        mprcEnter(objForm, "阿部", "次郎", "あべ", "1970/12/31", "7000000")
-        objForm.btnWrite.PerformClick()
+        mprcWrite(objForm, mastrSuzuki)
+        mprcWrite(objForm, mastrAbe)
 
         objForm.btnSearch.PerformClick()
 
