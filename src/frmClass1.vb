@@ -14,13 +14,17 @@ Public Class frmClass1
     Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click
         ' Each click builds a fresh object and replaces the previous one, so only the latest entry
         ' is kept.
+        ' 日付や数値に変換できない入力は登録せず、前のデータを残す
+        If Not IsDate(txtBirth.Text) OrElse Not IsNumeric(txtIncome.Text) Then
+            MessageBox.Show("誕生日と年収を正しく入力してください")
+            Return
+        End If
         mobjPerson = New clsPerson
 
         With mobjPerson
             .pstrSei = txtSei.Text
             .pstrMei = txtMei.Text
             .pstrFurigana = txtFurigana.Text
-            ' CDate and CInt throw on text they cannot convert, including an empty box.
             .pdteBirth = CDate(txtBirth.Text)
             .pintIncome = CInt(txtIncome.Text)
         End With
@@ -36,7 +40,8 @@ Public Class frmClass1
     End Sub
 
     Private Sub btnQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuit.Click
-        Dim objMenu As New frmMenu
+        ' 隠れているメニューをもう一度表示する
+        Dim objMenu As Form = Application.OpenForms("frmMenu")
         objMenu.Show()
         Me.Close()
     End Sub

@@ -18,16 +18,22 @@ Public Class frmCollection1
 	Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click
 
 		Dim lintIndex As Integer
+		Dim ldteBirth As Date
+		Dim lintIncome As Integer
+
+		' 日付や数値に読めない入力は登録しない
+		If Not Date.TryParse(txtBirth.Text, ldteBirth) OrElse Not Integer.TryParse(txtIncome.Text, lintIncome) Then
+			MessageBox.Show("誕生日と年収を正しく入力してください")
+			Return
+		End If
 		mobjPerson = New clsPerson
 
 		With mobjPerson
 			.pstrSei = txtSei.Text
 			.pstrMei = txtMei.Text
 			.pstrFurigana = txtFurigana.Text
-			' Parse throws on empty or malformed text before anything is added, so a bad entry
-			' leaves the collection unchanged.
-			.pdteBirth = Date.Parse(txtBirth.Text)
-			.pintIncome = Integer.Parse(txtIncome.Text)
+			.pdteBirth = ldteBirth
+			.pintIncome = lintIncome
 		End With
 
 		With mcolpersons
@@ -50,7 +56,8 @@ Public Class frmCollection1
 	End Sub
 
 	Private Sub btnQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuit.Click
-		Dim openmenu1 As New frmMenu()
+		' 隠れているメニューをもう一度表示する
+		Dim openmenu1 As Form = Application.OpenForms("frmMenu")
 		openmenu1.Show()
 		Me.Close()
 	End Sub

@@ -34,6 +34,16 @@ Public Class frmSortList
     ' Outline : [書く」ボタンが押された場合の処理
     '-----------------------------------------------------
     Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click
+        ' << 変数定義 >>
+        Dim dteBirth As Date        ' 誕生日
+        Dim intIncome As Integer    ' 年収
+
+        ' 誕生日と年収が読めなければ登録しない（年収は読み込み時の通貨表示でも読める）
+        If Not DateTime.TryParse(txtBirth.Text, dteBirth) OrElse Not Integer.TryParse(txtIncome.Text, Globalization.NumberStyles.Currency, Nothing, intIncome) Then
+            MessageBox.Show("誕生日と年収を正しく入力してください")
+            Return
+        End If
+
         ' 登録オブジェクトを生成する
         mobjPerson = New clsPerson
 
@@ -42,10 +52,8 @@ Public Class frmSortList
             .pstrSei = txtSei.Text
             .pstrMei = txtMei.Text
             .pstrFurigana = txtFurigana.Text
-            ' DateTime.Parse throws on empty or unreadable text, and nothing here catches it.
-            .pdteBirth = DateTime.Parse(txtBirth.Text)
-            ' Integer.Parse throws on empty text, on separators, and above 2147483647.
-            .pintIncome = Integer.Parse(txtIncome.Text)
+            .pdteBirth = dteBirth
+            .pintIncome = intIncome
         End With
 
         ' 登録する
@@ -96,6 +104,11 @@ Public Class frmSortList
             ' This runs only after btnSearch_Click. A list selection sets mblnSearch back to
             ' False.
             mobjPerson = mcolpersons.fPersonRead(txtFurigana.Text)
+            ' 登録されていないふりがなでは何も表示しない
+            If mobjPerson Is Nothing Then
+                MessageBox.Show("このふりがなは登録されていません")
+                Return
+            End If
         Else
             ' An empty selection gives "" and Short.Parse throws. Values above 32767 overflow.
             intIndex = Short.Parse(lstPersonIndex.Text)
@@ -128,7 +141,7 @@ Public Class frmSortList
     '-----------------------------------------------------
     Private Sub btnQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuit.Click
 
-        Dim frmMenu As New frmMenu          ' メニュー画面
+        Dim frmMenu As Form = Application.OpenForms("frmMenu")   ' 隠れているメニュー画面
         frmMenu.Show()          ' メニューフォームを表示する
         Me.Close()                          ' 本フォームを閉じる
 
@@ -164,8 +177,7 @@ Public Class frmSortList
             ' Setting txtIncome here also raises txtIncome_TextChanged and shows btnWrite.
             ' btnRead_Click hides it again only after this call returns.
             txtBirth.Text = .pdteBirth.ToLongDateString
-            ' The currency text written here, such as a symbol and group separators, is not
-            ' accepted by Integer.Parse in btnWrite_Click.
+            ' The currency text written here is read back in btnWrite_Click with NumberStyles.Currency.
             txtIncome.Text = .pintIncome.ToString("C")
         End With
     End Sub
@@ -200,6 +212,8 @@ Public Class frmSortList
         ' is typed.
         lstPersonIndex.Visible = False
         btnSearch.Visible = False
+        ' txtIncome のクリアで表示された「書く」ボタンを消す
+        btnWrite.Visible = False
 
         ' ふりがな入力の台詞を出して、フォーカスを移動する
         txtFurigana.Focus()

@@ -44,6 +44,9 @@ Public Class FormTests
         Return strText
     End Function
 
+    ' 誕生日か年収が読めないときのメッセージ
+    Private Const mcstrMSGBadEntry As String = "誕生日と年収を正しく入力してください"
+
     ' テストで書く二人（姓、名、ふりがな、誕生日、年収）
     Private ReadOnly mastrSuzuki() As String = {"鈴木", "花子", "すずき", "1985/05/06", "4000000"}
     Private ReadOnly mastrAbe() As String = {"阿部", "次郎", "あべ", "1970/12/31", "7000000"}
@@ -76,7 +79,8 @@ Public Class FormTests
         CType(objForm.Controls("btnQuit"), Button).PerformClick()
 
         Assert.True(objForm.IsDisposed)
-        Assert.Contains(Application.OpenForms.OfType(Of frmMenu), Function(m) m IsNot objMenu AndAlso m.Visible)
+        Assert.True(objMenu.Visible)
+        Assert.Single(Application.OpenForms.OfType(Of frmMenu))
     End Sub
 
     <Fact>
@@ -84,6 +88,9 @@ Public Class FormTests
         Dim objForm As New frmClass1
         objForm.Show()
         mprcWrite(objForm, {"山田", "太郎", "やまだ", "1990/01/02", "5000000"})
+
+        ' 誕生日が空なら断り、前の人を残す
+        Assert.Equal(mcstrMSGBadEntry, fMessageOf(Sub() mprcWrite(objForm, {"佐藤", "一郎", "さとう", "", "3000000"})))
 
         Dim strMessage As String = fMessageOf(AddressOf objForm.btnRead.PerformClick)
 
@@ -112,6 +119,10 @@ Public Class FormTests
         Assert.Equal({0, 1}, objForm.lstPersonIndex.Items.Cast(Of Integer))
         Assert.All({objForm.txtSei, objForm.txtMei, objForm.txtFurigana, objForm.txtBirth, objForm.txtIncome}, Sub(t) Assert.Equal("", t.Text))
 
+        ' 年収が数でなければ断る
+        Assert.Equal(mcstrMSGBadEntry, fMessageOf(Sub() mprcWrite(objForm, {"佐藤", "一郎", "さとう", "1970/12/31", "abc"})))
+        Assert.Equal("2人", objForm.lblNumber.Text)
+
         objForm.lstPersonIndex.SelectedIndex = 1
         objForm.btnRead.PerformClick()
 
@@ -134,6 +145,11 @@ Public Class FormTests
 
         Assert.Equal({"阿部", "次郎", "あべ", New Date(1970, 12, 31).ToLongDateString, 7000000.ToString("C")},
                      {objForm.txtSei.Text, objForm.txtMei.Text, objForm.txtFurigana.Text, objForm.txtBirth.Text, objForm.txtIncome.Text})
+
+        ' 読んだ表示（長い日付と通貨）を直して別のふりがなで書ける
+        mprcWrite(objForm, {"阿部", "三郎", "あべさぶ", objForm.txtBirth.Text, objForm.txtIncome.Text.Replace("7", "8")})
+
+        Assert.Equal("3人", objForm.lblNumber.Text)
     End Sub
 
     <Fact>
@@ -148,6 +164,10 @@ Public Class FormTests
         Assert.Equal("1人", objForm.lblNumber.Text)
         Assert.Equal(1, objForm.lstPersonIndex.Items.Count)
         Assert.Equal("", objForm.txtFurigana.Text)
+
+        ' 誕生日が空なら断る
+        Assert.Equal(mcstrMSGBadEntry, fMessageOf(Sub() mprcWrite(objForm, {"佐藤", "一郎", "さとう", "", "7000000"})))
+        Assert.Equal("1人", objForm.lblNumber.Text)
     End Sub
 
     <Fact>
@@ -166,5 +186,12 @@ Public Class FormTests
         objForm.btnRead.PerformClick()
 
         Assert.Equal({"鈴木", "花子", "すずき"}, {objForm.txtSei.Text, objForm.txtMei.Text, objForm.txtFurigana.Text})
+
+        ' 読んだ後の検索では「書く」ボタンを出さず、ないふりがなは断る
+        objForm.btnSearch.PerformClick()
+        Assert.False(objForm.btnWrite.Visible)
+
+        objForm.txtFurigana.Text = "たなか"
+        Assert.Equal("このふりがなは登録されていません", fMessageOf(AddressOf objForm.btnRead.PerformClick))
     End Sub
 End Class
