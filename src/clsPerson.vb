@@ -78,9 +78,9 @@ Public Class clsPerson
         strName = Trim(mstrSei) & ChrW(&H3000) & Trim(mstrMei)
 
         ' CR LF breaks lines inside the message box.
-        strTemp = "名前    : " & strName & Chr(13) & Chr(10)
-        strTemp = strTemp & "ふりがな : " & mstrFurigana & Chr(13) & Chr(10)
-        strTemp = strTemp & "年収     : " & mintIncome.ToString & Chr(13) & Chr(10)
+        strTemp = "名前    : " & strName & vbCrLf
+        strTemp = strTemp & "ふりがな : " & mstrFurigana & vbCrLf
+        strTemp = strTemp & "年収     : " & mintIncome.ToString & vbCrLf
         ' The date is formatted with the current culture.
         strTemp = strTemp & "誕生日   : " & mdteBirth.ToString
 
