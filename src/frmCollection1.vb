@@ -57,12 +57,12 @@ Public Class frmCollection1
 
 	Private Sub btnQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuit.Click
 		' 隠れているメニューをもう一度表示する
-		Dim openmenu1 As Form = Application.OpenForms("frmMenu")
-		openmenu1.Show()
+		Dim objMenu As Form = Application.OpenForms("frmMenu")
+		objMenu.Show()
 		Me.Close()
 	End Sub
 
-	Private Sub frmClass1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmCollection1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 	End Sub
 

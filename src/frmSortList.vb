@@ -141,8 +141,8 @@ Public Class frmSortList
     '-----------------------------------------------------
     Private Sub btnQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuit.Click
 
-        Dim frmMenu As Form = Application.OpenForms("frmMenu")   ' 隠れているメニュー画面
-        frmMenu.Show()          ' メニューフォームを表示する
+        Dim objMenu As Form = Application.OpenForms("frmMenu")   ' 隠れているメニュー画面
+        objMenu.Show()          ' メニューフォームを表示する
         Me.Close()                          ' 本フォームを閉じる
 
     End Sub
